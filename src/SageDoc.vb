@@ -1,0 +1,83 @@
+Public Class SageDoc
+
+
+	Private _Cab As DOCGCCAB
+	Private _Lin As List(Of DOCGCLIN)
+	''' <summary>
+	''' Placeholders are {0} document type, {1} number, {2} series and {3} year. The number and year
+	''' go in unquoted as integers.
+	''' </summary>
+	Private Const SqlCab As String = "SELECT * FROM DOCGCCAB WHERE (TPDOC = N'{0}') AND (NNUMDOC = {1}) AND (SERIE = N'{2}') AND (ANO = {3})"
+	''' <summary>
+	''' The lines table filters on TPDOCUM instead of TPDOC, and the lines come back sorted by
+	''' ORDENACA.
+	''' </summary>
+	Private Const SqlLin As String = "SELECT * FROM DOCGCLIN WHERE (TPDOCUM = N'{0}') AND (NNUMDOC = {1}) AND (SERIE = N'{2}') AND (ANO = {3}) ORDER BY ORDENACA"
+
+	Public Property Cab() As DOCGCCAB
+		Get
+			Return _Cab
+		End Get
+		Set(ByVal value As DOCGCCAB)
+			_Cab = value
+		End Set
+	End Property
+
+	Public Property Lin() As List(Of DOCGCLIN)
+		Get
+			Return _Lin
+		End Get
+		Set(ByVal value As List(Of DOCGCLIN))
+			_Lin = value
+		End Set
+	End Property
+
+	Public Property ConectionString() As Integer
+		Get
+			Return 0
+		End Get
+		Set(ByVal value As Integer)
+
+		End Set
+	End Property
+
+	''' <summary>
+	''' A document key made of type, series, number and year. These match the four filters used in
+	''' SqlCab and SqlLin.
+	''' </summary>
+	Public Structure KD
+		Public TdDoc As String
+		Public Serie As String
+		Public Numero As Integer
+		Public Ano As Integer
+	End Structure
+
+	''' <summary>
+	''' Returns True whenever the query runs without error, even if no header row matched.
+	''' </summary>
+	Public Function Ler(ByVal sKey As KD) As Boolean
+
+		Dim sSql As String = String.Format(SqlCab, Replace(sKey.TdDoc, "'", "''"), sKey.Numero, Replace(sKey.Serie, "'", "''"), sKey.Ano)
+
+		'DataTable
+		Dim myRecord As DataTable
+
+		Dim cAceso As New AcessoDados With {.ConectionString = ConectionString}
+
+		myRecord = cAceso.DataTable_Get(sSql)
+
+		CarregaCab(myRecord)
+
+		Return True
+
+	End Function
+
+	Private Function CarregaCab(ByVal dt As DataTable) As Boolean
+		Return True
+	End Function
+
+	Private Function CarregaLin(ByVal dt As DataTable) As Boolean
+		Return True
+	End Function
+
+End Class

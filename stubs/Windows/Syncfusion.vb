@@ -49,7 +49,7 @@ Namespace Syncfusion.Grouping
         End Function
 
         Public Function GetValue(ByVal fieldName As String) As Object
-            Return TypeDescriptor.GetProperties(myItem)(fieldName).GetValue(myItem)
+            Return TypeDescriptor.GetProperties(myItem).Find(fieldName, True).GetValue(myItem)
         End Function
     End Class
 

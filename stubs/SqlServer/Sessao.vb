@@ -50,7 +50,8 @@ Friend Class Sessao
                         Envia(t)
                 End Select
             Loop
-        Catch ex As IOException
+        Catch ex As Exception
+            Console.WriteLine(ex.Message)
         Finally
             If myPg IsNot Nothing Then myPg.Dispose()
             myCliente.Close()
@@ -236,8 +237,8 @@ Friend Class Sessao
                     If conjuntos = 0 Then t.Done(fim, Tokens.DONE_MORE Or Tokens.DONE_COUNT, 0, Math.Max(0, leitor.RecordsAffected))
                 End Using
             End Using
-        Catch ex As PostgresException
-            t.Erro(50000, 16, ex.MessageText)
+        Catch ex As Exception
+            t.Erro(50000, 16, If(TryCast(ex, PostgresException)?.MessageText, ex.Message))
             t.Done(fim, Tokens.DONE_MORE Or Tokens.DONE_ERROR, 0, 0)
         End Try
     End Sub
@@ -249,7 +250,10 @@ Friend Class Sessao
         Dim linhas As New List(Of Object())
         Do While leitor.Read()
             Dim v(leitor.FieldCount - 1) As Object
-            leitor.GetValues(v)
+            For i As Integer = 0 To v.Length - 1
+                ' A type that Npgsql does not know, such as one an extension added later, comes as text.
+                v(i) = If(leitor.GetFieldType(i) Is GetType(Object), leitor.GetFieldValue(Of String)(i), leitor.GetValue(i))
+            Next
             linhas.Add(v)
         Loop
         Dim colunas As New List(Of Coluna)

@@ -6,6 +6,9 @@ Imports System.IO
 
 Public Module Kernel32Ini
 
+    ''' <summary>The system's code page, as Windows writes INI files: no byte order mark.</summary>
+    Private ReadOnly Codificacao As System.Text.Encoding = If(System.Text.Encoding.Default.CodePage = 65001, New System.Text.UTF8Encoding(False), System.Text.Encoding.Default)
+
     Private Function Ficheiro(ByVal lpFileName As String) As String
         If String.IsNullOrEmpty(lpFileName) Then lpFileName = "win.ini"
         If Path.GetDirectoryName(lpFileName) = "" Then lpFileName = Path.Combine(If(Environment.GetEnvironmentVariable("WINDIR"), ""), lpFileName)
@@ -31,7 +34,7 @@ Public Module Kernel32Ini
         Dim sFile As String = Ficheiro(lpFileName)
         If File.Exists(sFile) Then
             Dim dentro As Boolean = False
-            For Each linha As String In File.ReadAllLines(sFile, System.Text.Encoding.Default)
+            For Each linha As String In File.ReadAllLines(sFile, Codificacao)
                 If Seccao(linha) IsNot Nothing Then
                     If dentro Then Exit For
                     dentro = String.Equals(Seccao(linha), lpApplicationName, StringComparison.OrdinalIgnoreCase)
@@ -53,7 +56,7 @@ Public Module Kernel32Ini
     Public Function WritePrivateProfileString(ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
         Dim sFile As String = Ficheiro(lpFileName)
         Dim linhas As New List(Of String)
-        If File.Exists(sFile) Then linhas.AddRange(File.ReadAllLines(sFile, System.Text.Encoding.Default))
+        If File.Exists(sFile) Then linhas.AddRange(File.ReadAllLines(sFile, Codificacao))
         Dim novaLinha As String = lpKeyName & "=" & lpString
         Dim inicio As Integer = linhas.FindIndex(Function(l) String.Equals(Seccao(l), lpApplicationName, StringComparison.OrdinalIgnoreCase))
         If inicio < 0 Then
@@ -71,7 +74,7 @@ Public Module Kernel32Ini
                 linhas.Insert(fim, novaLinha)
             End If
         End If
-        File.WriteAllLines(sFile, linhas, System.Text.Encoding.Default)
+        File.WriteAllLines(sFile, linhas, Codificacao)
         Return 1
     End Function
 

@@ -141,7 +141,7 @@ Public Class Crystal
                     ' Only 0 (preview) and 1 (print) act. Any other destination does all the
                     ' setup and then nothing.
                     If _destination = 0 Then ''Visualizar no ecran do computador
-                        Dim frm As New Visu(reportDocument)
+                        Dim frm As New Visu(reportDocument) With {._formPai = _formPai}
 
                         frm.Show()
                     ElseIf _destination = 1 Then ''imprimir

@@ -29,6 +29,8 @@ Public Class Sage100C_Listas
 
 		Dim sSql As String = String.Empty
 		Select Case sTabela
+			Case tv.CodigosPostais
+				sSql = "SELECT COD AS Codigo, DESCR AS Nome FROM CODPOST"
 			Case tv.Armazens
 				sSql = "SELECT CODIGO, NOME FROM ARMAZENS"
 			Case tv.Unidades

@@ -29,6 +29,7 @@ Public Class Sage100C_Validar
 				sSql = String.Format("SELECT DESCR FROM PAISES WHERE (COD = N'{0}')", Replace(inCodigo, "'", "''"))
 
 			Case tv.TpDoc
+				Return New SageTipoDoc With {.ConnectionString = _ConnectionString}.ValidaDocumento(inCodigo).Nome
 
 			Case Else
 				Return ""

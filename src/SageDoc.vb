@@ -3,6 +3,7 @@ Public Class SageDoc
 
 	Private _Cab As DOCGCCAB
 	Private _Lin As List(Of DOCGCLIN)
+	Private _ConectionString As String = String.Empty
 	''' <summary>
 	''' Placeholders are {0} document type, {1} number, {2} series and {3} year. The number and year
 	''' go in unquoted as integers.
@@ -32,12 +33,12 @@ Public Class SageDoc
 		End Set
 	End Property
 
-	Public Property ConectionString() As Integer
+	Public Property ConectionString() As String
 		Get
-			Return 0
+			Return _ConectionString
 		End Get
-		Set(ByVal value As Integer)
-
+		Set(ByVal value As String)
+			_ConectionString = value
 		End Set
 	End Property
 
@@ -68,16 +69,35 @@ Public Class SageDoc
 
 		CarregaCab(myRecord)
 
+		sSql = String.Format(SqlLin, Replace(sKey.TdDoc, "'", "''"), sKey.Numero, Replace(sKey.Serie, "'", "''"), sKey.Ano)
+		CarregaLin(cAceso.DataTable_Get(sSql))
+
 		Return True
 
 	End Function
 
+	''' <summary>
+	''' Cab is the header row, Nothing when no row matched.
+	''' </summary>
 	Private Function CarregaCab(ByVal dt As DataTable) As Boolean
+		_Cab = If(dt.Rows.Count = 0, Nothing, Novo(Of DOCGCCAB)(dt.Rows(0)))
 		Return True
 	End Function
 
 	Private Function CarregaLin(ByVal dt As DataTable) As Boolean
+		_Lin = dt.Rows.Cast(Of DataRow).Select(Function(dr) Novo(Of DOCGCLIN)(dr)).ToList()
 		Return True
+	End Function
+
+	''' <summary>
+	''' Builds T through its only constructor, each argument from the row's column of the
+	''' parameter's name less its trailing underscore, DBNull as Nothing.
+	''' </summary>
+	Private Shared Function Novo(Of T)(ByVal dr As DataRow) As T
+		Dim construtor As Reflection.ConstructorInfo = GetType(T).GetConstructors()(0)
+		Dim argumentos As Object() = construtor.GetParameters().Select(Function(p) If(IsDBNull(dr(p.Name.TrimEnd("_"c))), Nothing,
+			CTypeDynamic(dr(p.Name.TrimEnd("_"c)), If(Nullable.GetUnderlyingType(p.ParameterType), p.ParameterType)))).ToArray()
+		Return CType(construtor.Invoke(argumentos), T)
 	End Function
 
 End Class

@@ -37,7 +37,6 @@ Public Class Sistema
         Else
             If sVersao > FormataVersao(dtEmpresa.Rows(0)("versaoEXE").ToString()) Then
                 dtEmpresa.Rows(0)("versaoEXE") = sVersao
-                dtEmpresa.AcceptChanges()
                 acesso.DataTable_Set(dtEmpresa, sSql)
             ElseIf FormataVersao(dtEmpresa.Rows(0)("versaoEXE").ToString()) > sVersao Then
                 MsgBox("A sua versão está desactualizada." & vbCrLf & _

@@ -11,10 +11,19 @@ Public Class VerificaBD
     End Property
 
     ''' <summary>
-    ''' Always returns True; the catalog path is never read.
+    ''' Checks the database of Ligacao against the catalog file sCatalogo; False when a difference
+    ''' was found.
     ''' </summary>
     Public Function VerificaBaseDeDados(ByVal sCatalogo As String) As Boolean
-        Return True
+        Dim bErro As Boolean = False
+        Dim oManager As New BaseDadosManager With {.LigacaoSql = _Ligacao}
+        AddHandler oManager.ErroTabela, Sub(s) bErro = True
+        AddHandler oManager.ErroColuna, Sub(s) bErro = True
+        AddHandler oManager.ErroIndice, Sub(s) bErro = True
+        AddHandler oManager.ErroVista, Sub(s) bErro = True
+        AddHandler oManager.ErroStored, Sub(s) bErro = True
+        oManager.VerificaCatalogo(sCatalogo)
+        Return Not bErro
     End Function
 
 End Class

@@ -11,7 +11,7 @@ Public Class Visu
         crVisu.ReportSource = reportDocument
     End Sub
 
-    Private _formPai As Form
+    Friend _formPai As Form
 
     Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
         MyBase.OnLoad(e)

@@ -51,4 +51,13 @@ Public Class CatalogoTests
         Assert.Equal({"catx_cab não existe !", "Tabela: catx_lin - Coluna: artigo Tem comprimento diferente"}, erros)
     End Sub
 
+    <Fact>
+    Public Sub VerificaBDTellsWhetherTheDatabaseMatchesItsCatalog()
+        Dim sFicheiro As String = Gera()
+        Dim oVerifica As New VerificaBD With {.Ligacao = Ligacao()}
+        Assert.True(oVerifica.VerificaBaseDeDados(sFicheiro))
+        Executa("ALTER TABLE catx_cab ALTER COLUMN Nome SET NOT NULL")
+        Assert.False(oVerifica.VerificaBaseDeDados(sFicheiro))
+    End Sub
+
 End Class

@@ -16,13 +16,13 @@ Public Class CrystalTests
         Environment.SetEnvironmentVariable("CRYSTAL_PRINTER_FOLDER", mySaida)
     End Sub
 
-    Private Function Relatorio(ByVal sMapa As String, ByVal iDestino As Integer, ByVal erros As List(Of String)) As Crystal
+    Private Function Relatorio(ByVal sMapa As String, ByVal iDestino As Integer, ByVal erros As List(Of String), Optional ByVal pai As Form = Nothing) As Crystal
         Dim parametros As New List(Of crParametro) From {
             New crParametro With {.crNomeParametro = "numdoc", .crValorDoParametro = "12"},
             New crParametro With {.crNomeParametro = "CLIENTE", .crValorDoParametro = "C001"},
             New crParametro With {.crNomeParametro = "Pm-@Filtro", .crValorDoParametro = "x"}}
         Dim login As New crLoginSql With {.crServidor = "srv", .crBaseDados = "db", .crUser = "u", .crPassword = "p"}
-        Dim oCrystal As New Crystal(sMapa, "u", parametros, iDestino, New Drawing.Printing.PrinterSettings, Nothing, login)
+        Dim oCrystal As New Crystal(sMapa, "u", parametros, iDestino, New Drawing.Printing.PrinterSettings, pai, login)
         AddHandler oCrystal.Erro, Sub(s) erros.Add(s)
         Return oCrystal
     End Function
@@ -44,12 +44,16 @@ Public Class CrystalTests
     End Sub
 
     <Fact>
-    Public Sub PreviewOpensTheViewer()
+    Public Sub PreviewOpensTheViewerOwnedByTheGivenForm()
         Dim erros As New List(Of String)
-        Relatorio(myMapa, 0, erros).PrintReport()
+        Dim pai As New Form
+        pai.Show()
+        Relatorio(myMapa, 0, erros, pai).PrintReport()
         Dim frm As Visu = Application.OpenForms.OfType(Of Visu)().Single()
         Assert.Contains("Documento 12 de C001", frm.crVisu.Controls(0).Text)
+        Assert.Same(pai, frm.Owner)
         frm.Close()
+        pai.Close()
         Assert.Empty(Directory.GetFiles(mySaida))
     End Sub
 

@@ -32,13 +32,15 @@ Public Class LigacaoTests
     End Sub
 
     <Fact>
-    Public Sub FirstRunRecordsTheVersion()
+    Public Sub FirstRunRecordsTheVersionAndANewerOneUpdatesIt()
         Dim oAcesso As New AcessoDados With {.ConectionString = Ligacao().ConnectionString}
         oAcesso.ExecutaSql("DELETE FROM isi_sistema WHERE Numero = 901")
         Assert.True(New Sistema().sistema(901, "1.2.3.4", oAcesso.ConectionString))
         Dim dt As DataTable = oAcesso.DataTable_Get("SELECT * FROM isi_sistema WHERE Numero = 901")
         Assert.Equal("1.02.003.0004", dt.Rows.Cast(Of DataRow).Single()("versaoEXE"))
         Assert.Equal(0, dt.Rows(0)("VersaoCatalogo"))
+        Assert.True(New Sistema().sistema(901, "1.2.10.0", oAcesso.ConectionString))
+        Assert.Equal("1.02.010.0000", oAcesso.DataTable_Get("SELECT versaoEXE FROM isi_sistema WHERE Numero = 901").Rows(0)(0))
     End Sub
 
 End Class

@@ -5,6 +5,7 @@ Public Class SageTests
     <Fact>
     Public Sub ListsComeFromTheSageTables()
         Dim oListas As New Sage100C_Listas(myC)
+        Assert.Equal("Porto", oListas.Obter(Sage100C_Listas.tv.CodigosPostais).Select("Codigo = '4000-001'").Single()("Nome"))
         Dim dt As DataTable = oListas.Obter(Sage100C_Listas.tv.Armazens)
         Assert.Equal({"A1", "A2", "A3"}, dt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("CODIGO"))).OrderBy(Function(s) s))
         Assert.Equal("Quilograma", oListas.Obter(Sage100C_Listas.tv.Unidades).Select("Codigo = 'KG'").Single()("Nome"))
@@ -22,6 +23,7 @@ Public Class SageTests
         Dim oValidar As New Sage100C_Validar(myC)
         Assert.Equal("Lisboa", oValidar.Valida(Sage100C_Validar.tv.CodigosPostais, "1000-001"))
         Assert.Equal("Portugal", oValidar.Valida(Sage100C_Validar.tv.Paises, "PT"))
+        Assert.Equal("Guia interna", oValidar.Valida(Sage100C_Validar.tv.TpDoc, "GI"))
         Assert.ThrowsAny(Of Exception)(Function() oValidar.Valida(Sage100C_Validar.tv.Paises, "X'Y"))
     End Sub
 
@@ -66,6 +68,17 @@ Public Class SageTests
         Assert.Equal(New Byte() {1, 2}, oCliente.DBTS)
         Assert.False(oCliente.Ler("C999"))
         Assert.Null(oCliente.Registo)
+    End Sub
+
+    <Fact>
+    Public Sub SalesDocumentIsReadWithItsLines()
+        Dim oDoc As New SageDoc With {.ConectionString = myC}
+        Assert.True(oDoc.Ler(New SageDoc.KD With {.TdDoc = "FT", .Serie = "2024", .Numero = 7, .Ano = 2024}))
+        Assert.Equal({"FT", "7", "123.4500"}, {oDoc.Cab.TPDOC, CStr(oDoc.Cab.NNUMDOC), oDoc.Cab.TOTDOC.ToString(Globalization.CultureInfo.InvariantCulture)})
+        Assert.Equal({"ART-A 1", "ART-B 2", "ART-C 3"}, oDoc.Lin.Select(Function(l) l.ARTIGO & " " & l.QUANT))
+        Assert.True(oDoc.Ler(New SageDoc.KD With {.TdDoc = "FT", .Serie = "2024", .Numero = 99, .Ano = 2024}))
+        Assert.Null(oDoc.Cab)
+        Assert.Empty(oDoc.Lin)
     End Sub
 
     <Fact>

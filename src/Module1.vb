@@ -159,6 +159,7 @@ Public Class Base
 
         Dim frm As New frmSql
         frm.ShowDialog()
+        If frm.Saida <> 1 Then Return False
         Try
 
             Dim oPersistencia As New lanleLix.ini

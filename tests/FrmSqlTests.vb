@@ -36,4 +36,22 @@ Public Class FrmSqlTests
         Assert.Equal(oLigacao.Password, oIni.Ler("SQL", "Password", bDesencripta:=True))
     End Sub
 
+    <Fact>
+    Public Sub SairLeavesTheSavedConnectionAsItWas()
+        Dim sIni As String = Path.Combine(NovaPasta(), "ligacao.ini")
+        File.WriteAllText(sIni, "[SQL]" & vbCrLf & "Servidor=srv" & vbCrLf & "Empresa=db" & vbCrLf & "Username=u" & vbCrLf & "Password=" & New Base().Encripta("pw") & vbCrLf)
+        Dim antes As String = File.ReadAllText(sIni)
+        Dim acao As EventHandler = Sub()
+                                       Dim frm As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Name = "frmSql" AndAlso f.Visible)
+                                       If frm IsNot Nothing Then CType(frm.Controls.Find("btSair", False).Single(), Button).PerformClick()
+                                   End Sub
+        AddHandler Application.Idle, acao
+        Try
+            Assert.False(New Base().Ligacaodados_Criar(sIni))
+        Finally
+            RemoveHandler Application.Idle, acao
+        End Try
+        Assert.Equal(antes, File.ReadAllText(sIni))
+    End Sub
+
 End Class

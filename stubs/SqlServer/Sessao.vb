@@ -231,7 +231,7 @@ Friend Class Sessao
                     Do
                         If leitor.FieldCount > 0 Then
                             conjuntos += 1
-                            Resultado(leitor, schema, t, fim)
+                            Resultado(leitor, schema, t, fim, sql)
                         End If
                     Loop While leitor.NextResult()
                     If conjuntos = 0 Then t.Done(fim, Tokens.DONE_MORE Or Tokens.DONE_COUNT, 0, Math.Max(0, leitor.RecordsAffected))
@@ -246,7 +246,7 @@ Friend Class Sessao
     ''' <summary>
     ''' One result set: COLMETADATA, in browse mode TABNAME and COLINFO, the rows and DONE.
     ''' </summary>
-    Private Sub Resultado(ByVal leitor As NpgsqlDataReader, ByVal schema As IList(Of Schema.NpgsqlDbColumn), ByVal t As Tokens, ByVal fim As Byte)
+    Private Sub Resultado(ByVal leitor As NpgsqlDataReader, ByVal schema As IList(Of Schema.NpgsqlDbColumn), ByVal t As Tokens, ByVal fim As Byte, ByVal sql As String)
         Dim linhas As New List(Of Object())
         Do While leitor.Read()
             Dim v(leitor.FieldCount - 1) As Object
@@ -259,7 +259,9 @@ Friend Class Sessao
         Dim colunas As New List(Of Coluna)
         Dim tabelas As New List(Of String)
         For i As Integer = 0 To leitor.FieldCount - 1
-            Dim c As New Coluna With {.Nome = leitor.GetName(i)}
+            ' SQL Server names a column as the statement spells it; PostgreSQL folds it to lower case.
+            Dim grafia As Match = Regex.Match(sql, "(?<!\w)" & Regex.Escape(leitor.GetName(i)) & "(?!\w)", RegexOptions.IgnoreCase)
+            Dim c As New Coluna With {.Nome = If(grafia.Success, grafia.Value, leitor.GetName(i))}
             Dim k As Integer = i
             Dim tipo As Type = leitor.GetFieldType(i)
             Select Case tipo

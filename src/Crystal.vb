@@ -147,6 +147,7 @@ Public Class Crystal
                     ElseIf _destination = 1 Then ''imprimir
                         ' One copy, not collated; start and end page 0 print every page.
                         reportDocument.PrintToPrinter(1, False, 0, 0)
+                        reportDocument.Close()
                     End If
 
                 End If
@@ -197,7 +198,8 @@ Public Class Crystal
                             ' value.
                             prmField.CurrentValues.AddValue(GetParametro(prmField.Name))
                         Case CrystalDecisions.Shared.ParameterValueKind.NumberParameter '0
-                            prmField.CurrentValues.AddValue(GetParametro(prmField.Name))
+                            ' The engine takes only a number here; a missing name gives 0.
+                            prmField.CurrentValues.AddValue(Val(GetParametro(prmField.Name)))
                         Case Else
 
                     End Select

@@ -2,7 +2,7 @@ Imports Syncfusion.Windows.Forms.Grid
 Imports Syncfusion.Grouping
 
 ''' <summary>
-''' Selection list window. The caller fills ListaGrid, and a double click only hides the form.
+''' Selection list window. The caller fills ListaGrid, and a double click ends it with DialogResult OK.
 ''' </summary>
 Public Class FrmLista
     Private Rec As Record
@@ -92,11 +92,11 @@ Public Class FrmLista
     End Sub
 
     ''' <summary>
-    ''' Hide rather than Close, so the form and its grid are not disposed and the caller can still
-    ''' use them.
+    ''' DialogResult OK marks the pick and hides the modal form rather than closing it, so the form
+    ''' and its grid are not disposed and the caller can still use them.
     ''' </summary>
     Private Sub ListaGrid_TableControlCellDoubleClick(ByVal sender As Object, ByVal e As Syncfusion.Windows.Forms.Grid.Grouping.GridTableControlCellClickEventArgs) Handles ListaGrid.TableControlCellDoubleClick
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     ''' <summary>
@@ -104,6 +104,6 @@ Public Class FrmLista
     ''' cell.
     ''' </summary>
     Private Sub ListaGrid_TableControlCurrentCellControlDoubleClick(ByVal sender As Object, ByVal e As Syncfusion.Windows.Forms.Grid.Grouping.GridTableControlControlEventArgs) Handles ListaGrid.TableControlCurrentCellControlDoubleClick
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
     End Sub
 End Class

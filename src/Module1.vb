@@ -131,7 +131,7 @@ Public Class Base
             Case Else
                 iSoma = 11 - iSoma
         End Select
-        If iSoma = Microsoft.VisualBasic.Right(sNIF.ToString, 1) Then e = True
+        If CStr(iSoma) = Microsoft.VisualBasic.Right(sNIF.ToString, 1) Then e = True
         Return e
     End Function
 
@@ -354,9 +354,8 @@ Public Class Lista
         End Set
     End Property
     Public Function Lista_Mostra() As Syncfusion.Grouping.Record
-        oFrm.ShowDialog()
         'Se o utilizador cancelou
-        If IsNothing(CType(oFrm.ListaGrid.Table, Syncfusion.Grouping.Table).CurrentRecord) Then
+        If oFrm.ShowDialog() <> DialogResult.OK OrElse IsNothing(CType(oFrm.ListaGrid.Table, Syncfusion.Grouping.Table).CurrentRecord) Then
             myRecord = Nothing
         Else
             myRecord = CType(oFrm.ListaGrid.Table, Syncfusion.Grouping.Table).CurrentRecord

@@ -245,9 +245,9 @@ Public Class RegimeIva100C
 			Dim dr As DataRow
 			' Only the first row is used if more than one row has this code.
 			dr = dt.Rows(0)
-			' Columns other than DTLIMIT are assigned without null checks. A null in any of them
-			' raises an exception, which the Catch below handles, and fields assigned before it
-			' stay overwritten.
+			' A null observation or exemption reason becomes "". A null in the other columns, DTLIMIT
+			' aside, raises an exception, which the Catch below handles, and fields assigned before
+			' it stay overwritten.
 			_CODIGO = dr("CODIGO")
 			_DESCR = dr("DESCR")
 			_TX1 = dr("TX1")
@@ -260,15 +260,15 @@ Public Class RegimeIva100C
 			_I3 = dr("I3")
 			_I4 = dr("I4")
 			_ESPFIS = dr("ESPFIS")
-			_OBSFISC = dr("OBSFISC")
+			_OBSFISC = IIf(IsDBNull(dr("OBSFISC")), "", dr("OBSFISC"))
 			' A null DTLIMIT becomes Nothing, which for a Date is its default value (01/01/0001,
 			' 00:00:00).
 			_DTLIMIT = IIf(IsDBNull(dr("DTLIMIT")) Or IsNothing(dr("DTLIMIT")), Nothing, dr("DTLIMIT"))
 			_ISO3166 = dr("ISO3166")
-			_MOTIVO_ISENCAO_TX1 = dr("MOTIVO_ISENCAO_TX1")
-			_MOTIVO_ISENCAO_TX2 = dr("MOTIVO_ISENCAO_TX2")
-			_MOTIVO_ISENCAO_TX3 = dr("MOTIVO_ISENCAO_TX3")
-			_MOTIVO_ISENCAO_TX4 = dr("MOTIVO_ISENCAO_TX4")
+			_MOTIVO_ISENCAO_TX1 = IIf(IsDBNull(dr("MOTIVO_ISENCAO_TX1")), "", dr("MOTIVO_ISENCAO_TX1"))
+			_MOTIVO_ISENCAO_TX2 = IIf(IsDBNull(dr("MOTIVO_ISENCAO_TX2")), "", dr("MOTIVO_ISENCAO_TX2"))
+			_MOTIVO_ISENCAO_TX3 = IIf(IsDBNull(dr("MOTIVO_ISENCAO_TX3")), "", dr("MOTIVO_ISENCAO_TX3"))
+			_MOTIVO_ISENCAO_TX4 = IIf(IsDBNull(dr("MOTIVO_ISENCAO_TX4")), "", dr("MOTIVO_ISENCAO_TX4"))
 			Return True
 		Catch ex As Exception
 			MsgBox(ex.Message.ToString)

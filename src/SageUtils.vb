@@ -6,7 +6,7 @@ Public Class SageUtils
     Const sqlModelo As String = "SELECT EMISSAO1 AS R1, NRVIAS_MODELO_1 AS V1, EMISSAO2 AS R2, NRVIAS_MODELO_2 AS V2, EMISSAO3 AS R3, NRVIAS_MODELO_3 AS V3, EMISSAO4 AS R4, NRVIAS_MODELO_4 AS V4, AREAG 
                                         FROM TPDOC WHERE (CODIGO = N'{0}')"
     Const sqlLimpa As String = "DELETE FROM IMPRESSA WHERE (UTILIZ = N'{0}')"
-    Const sqlProximoNumero As String = "SELECT MAX(CHAVE) + 1234 AS Chave FROM IMPRESSA"
+    Const sqlProximoNumero As String = "SELECT COALESCE(MAX(CHAVE), 0) + 1234 AS Chave FROM IMPRESSA"
     ''' <summary>
     ''' Chave joins characters 1, 11, 21 and 31 of HASHSIGN into a code of up to four characters.
     ''' </summary>

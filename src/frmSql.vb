@@ -30,9 +30,12 @@ Public Class frmSql
     End Sub
 
     Private Sub campo_password_Validated(sender As Object, e As EventArgs) Handles campo_Password.Validated
-        ' Leaving the password field reloads the database list; connection errors are not caught
-        ' here.
-        GetDatabaseNames()
+        ' Leaving the password field reloads the database list; a connection error leaves the list
+        ' as it was.
+        Try
+            GetDatabaseNames()
+        Catch ex As Exception
+        End Try
 
     End Sub
 

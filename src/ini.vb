@@ -23,7 +23,7 @@ Public Class ini
                 sValorOutput = sValor
             End If
 
-            WritePrivateProfileString(sSeccao, sParametro, sValorOutput, myPercurso)
+            If WritePrivateProfileString(sSeccao, sParametro, sValorOutput, myPercurso) = 0 Then Return False
             Return True
         Catch ex As Exception
             Return False

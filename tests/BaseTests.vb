@@ -20,6 +20,7 @@ Public Class BaseTests
         Assert.True(b.VerificaNIF("123456789"))
         Assert.True(b.VerificaNIF("501442600"))
         Assert.False(b.VerificaNIF("123456788"))
+        Assert.False(b.VerificaNIF("12345678X"))
         Assert.False(b.VerificaNIF("423456789"))
         Assert.False(b.VerificaNIF("12345678"))
         Assert.False(b.VerificaNIF(""))

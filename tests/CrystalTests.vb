@@ -9,6 +9,7 @@ Public Class CrystalTests
         File.WriteAllLines(myMapa, {"orientation=Landscape", "connection=Sage",
             "parameter=NumDoc;DiscreteValue;NumberParameter;InUse",
             "parameter=Cliente;DiscreteValue;StringParameter;InUse",
+            "parameter=Copias;DiscreteValue;NumberParameter;InUse",
             "parameter=INF_LIC;DiscreteValue;StringParameter;InUse",
             "parameter=Pm-@Filtro;DiscreteValue;StringParameter;InUse",
             "subreport=Linhas.rpt", "text=Documento {NumDoc} de {Cliente}"})
@@ -38,6 +39,7 @@ Public Class CrystalTests
         Assert.Contains("Connection SageLinhas: Server=srv; Database=db; User=u", sTexto)
         Assert.Contains("Parameter NumDoc: 12" & Environment.NewLine, sTexto)
         Assert.Contains("Parameter Cliente: C001" & Environment.NewLine, sTexto)
+        Assert.Contains("Parameter Copias: 0" & Environment.NewLine, sTexto)
         Assert.Contains("Parameter INF_LIC: -1" & Environment.NewLine, sTexto)
         Assert.Contains("Parameter Pm-@Filtro: " & Environment.NewLine, sTexto)
         Assert.Contains("Documento 12 de C001", sTexto)

@@ -37,13 +37,25 @@ Public Class FrmSqlTests
     End Sub
 
     <Fact>
-    Public Sub SairLeavesTheSavedConnectionAsItWas()
+    Public Sub AWrongPasswordThenSairLeavesTheSavedConnectionAsItWas()
         Dim sIni As String = Path.Combine(NovaPasta(), "ligacao.ini")
         File.WriteAllText(sIni, "[SQL]" & vbCrLf & "Servidor=srv" & vbCrLf & "Empresa=db" & vbCrLf & "Username=u" & vbCrLf & "Password=" & New Base().Encripta("pw") & vbCrLf)
         Dim antes As String = File.ReadAllText(sIni)
+        Dim erro As Exception = Nothing
         Dim acao As EventHandler = Sub()
                                        Dim frm As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Name = "frmSql" AndAlso f.Visible)
-                                       If frm IsNot Nothing Then CType(frm.Controls.Find("btSair", False).Single(), Button).PerformClick()
+                                       If frm Is Nothing Then Return
+                                       Dim campo = Function(s As String) frm.Controls.Find(s, False).Single()
+                                       campo("cb_Servidor").Text = Ligacao().Servidor
+                                       campo("campo_Username").Text = Ligacao().User
+                                       campo("campo_Password").Text = "errada"
+                                       Try
+                                           campo("campo_Password").Focus()
+                                           campo("cb_BaseDeDados").Focus()
+                                       Catch ex As Exception
+                                           erro = ex
+                                       End Try
+                                       CType(campo("btSair"), Button).PerformClick()
                                    End Sub
         AddHandler Application.Idle, acao
         Try
@@ -51,6 +63,7 @@ Public Class FrmSqlTests
         Finally
             RemoveHandler Application.Idle, acao
         End Try
+        Assert.Null(erro)
         Assert.Equal(antes, File.ReadAllText(sIni))
     End Sub
 

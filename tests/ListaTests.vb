@@ -37,7 +37,10 @@ Public Class ListaTests
 
     <Fact>
     Public Sub ClosedWithoutAPickGivesNothing()
-        Assert.Null(Mostra(Sub(frm, dgv) frm.Close()))
+        Assert.Null(Mostra(Sub(frm, dgv)
+                               GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dgv, {New DataGridViewCellEventArgs(1, 1)})
+                               frm.Close()
+                           End Sub))
     End Sub
 
 End Class

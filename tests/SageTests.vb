@@ -52,6 +52,8 @@ Public Class SageTests
         Assert.Equal(New Date, oRegime.DTLIMIT)
         Assert.True(oRegime.Ler("2"))
         Assert.Equal(#12/31/2030#, oRegime.DTLIMIT)
+        Assert.True(oRegime.Ler("3"))
+        Assert.Equal({"Madeira", "", ""}, {oRegime.DESCR, oRegime.OBSFISC, oRegime.MOTIVO_ISENCAO_TX4})
         Assert.False(oRegime.Ler("9"))
     End Sub
 
@@ -108,6 +110,8 @@ Public Class SageTests
         Assert.All(linhas, Sub(r) Assert.Equal("AKU4", r("CERT")))
         Assert.Single(dt.Select("UTILIZ = 'outro'"))
         Assert.False(oUtils.PedeImpressaoDocumentol(New SageKeyDoc With {.TdDoc = "FT", .Serie = "2024", .Numero = 99, .Ano = 2024}, "teste", 1, myC))
+        Executa("DELETE FROM IMPRESSA")
+        Assert.True(oUtils.PedeImpressaoDocumentol(oChave, "teste", 1, myC))
     End Sub
 
 End Class

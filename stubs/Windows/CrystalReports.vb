@@ -43,7 +43,18 @@ Namespace CrystalDecisions.Shared
     Public Class ParameterValues
         Inherits List(Of Object)
 
+        Friend Field As ParameterField
+
+        ''' <summary>
+        ''' As the engine does, refuses a value whose type does not match the field's: a number
+        ''' parameter takes a number and a string parameter a string.
+        ''' </summary>
         Public Sub AddValue(ByVal value As Object)
+            Dim numero As Boolean = Type.GetTypeCode(value.GetType()) >= TypeCode.SByte AndAlso Type.GetTypeCode(value.GetType()) <= TypeCode.Decimal
+            If (Field.ParameterValueType = ParameterValueKind.NumberParameter AndAlso Not numero) OrElse
+               (Field.ParameterValueType = ParameterValueKind.StringParameter AndAlso Not TypeOf value Is String) Then
+                Throw New ArgumentException("The value's type does not match the type of parameter " & Field.Name)
+            End If
             Add(value)
         End Sub
     End Class
@@ -53,7 +64,7 @@ Namespace CrystalDecisions.Shared
         Public Property PromptingType As DiscreteOrRangeKind
         Public Property ParameterValueType As ParameterValueKind
         Public Property ParameterFieldUsage2 As ParameterFieldUsage2
-        Public ReadOnly Property CurrentValues As New ParameterValues
+        Public ReadOnly Property CurrentValues As New ParameterValues With {.Field = Me}
     End Class
 
     Public Interface IConnectionInfo
@@ -144,6 +155,16 @@ Namespace CrystalDecisions.CrystalReports.Engine
             Next
             Return sb.ToString
         End Function
+
+        ''' <summary>
+        ''' Releases the loaded report: its definition, connections, parameters and subreports.
+        ''' </summary>
+        Public Sub Close()
+            myLines.Clear()
+            ParameterFields.Clear()
+            DataSourceConnections.Clear()
+            Subreports.Clear()
+        End Sub
 
         Public Sub PrintToPrinter(ByVal nCopies As Integer, ByVal collated As Boolean, ByVal startPageN As Integer, ByVal endPageN As Integer)
             Dim folder As String = Environment.GetEnvironmentVariable("CRYSTAL_PRINTER_FOLDER")

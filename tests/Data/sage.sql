@@ -6,7 +6,8 @@ CREATE TABLE RgIva (CODIGO varchar(10), DESCR varchar(60), TX1 numeric(10,4), TX
     OBSFISC varchar(60), DTLIMIT timestamp, ISO3166 varchar(5), MOTIVO_ISENCAO_TX1 varchar(10),
     MOTIVO_ISENCAO_TX2 varchar(10), MOTIVO_ISENCAO_TX3 varchar(10), MOTIVO_ISENCAO_TX4 varchar(10));
 INSERT INTO RgIva VALUES ('1', 'Continente', 23, 13, 6, 0, 1, 1, 2, 3, 4, 0, 'Normal', NULL, 'PT', '', '', '', 'M07'),
-    ('2', 'Açores', 16, 9, 4, 0, 1, 1, 2, 3, 4, 0, 'RA', '2030-12-31', 'PT-20', '', '', '', 'M07');
+    ('2', 'Açores', 16, 9, 4, 0, 1, 1, 2, 3, 4, 0, 'RA', '2030-12-31', 'PT-20', '', '', '', 'M07'),
+    ('3', 'Madeira', 22, 12, 5, 0, 1, 1, 2, 3, 4, 0, NULL, NULL, 'PT-30', NULL, NULL, NULL, NULL);
 CREATE TABLE TPDOC (CODIGO varchar(10), DESCR varchar(60), ENTIDADE smallint, AREAG smallint,
     EMISSAO1 varchar(60), NRVIAS_MODELO_1 smallint, EMISSAO2 varchar(60), NRVIAS_MODELO_2 smallint,
     EMISSAO3 varchar(60), NRVIAS_MODELO_3 smallint, EMISSAO4 varchar(60), NRVIAS_MODELO_4 smallint);

@@ -50,7 +50,8 @@ Namespace CrystalDecisions.Shared
         ''' parameter takes a number and a string parameter a string.
         ''' </summary>
         Public Sub AddValue(ByVal value As Object)
-            Dim numero As Boolean = Type.GetTypeCode(value.GetType()) >= TypeCode.SByte AndAlso Type.GetTypeCode(value.GetType()) <= TypeCode.Decimal
+            Dim codigo As TypeCode = Type.GetTypeCode(value.GetType())
+            Dim numero As Boolean = codigo >= TypeCode.SByte AndAlso codigo <= TypeCode.Decimal
             If (Field.ParameterValueType = ParameterValueKind.NumberParameter AndAlso Not numero) OrElse
                (Field.ParameterValueType = ParameterValueKind.StringParameter AndAlso Not TypeOf value Is String) Then
                 Throw New ArgumentException("The value's type does not match the type of parameter " & Field.Name)

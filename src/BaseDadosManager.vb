@@ -245,10 +245,9 @@ Public Class BaseDadosManager
     ''' </summary>
     Private Function LerCatalogo(ByVal sCatalogo As String) As CatalogoDEF
 
-        Dim s As String = sCatalogo
         Dim x As New XmlSerializer(GetType(CatalogoDEF))
         Dim cat As CatalogoDEF
-        Using reader As New StreamReader(s)
+        Using reader As New StreamReader(sCatalogo)
             cat = x.Deserialize(reader)
         End Using
         LerCatalogo = cat

@@ -1416,7 +1416,7 @@ Public Class Clientes100C
         Catch ex As Exception
             ' The message text is all that is kept of the exception. The stack trace and type are
             ' lost to callers.
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
             ' Fields assigned before the failing line keep their new values.
             Return False
         End Try

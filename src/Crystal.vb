@@ -168,7 +168,7 @@ Public Class Crystal
             reportDocument.Load(_reportName)
             Return True
         Catch ex As Exception
-            RaiseEvent Erro("Crystal::ExisteMapa: " & ex.Message.ToString)
+            RaiseEvent Erro("Crystal::ExisteMapa: " & ex.Message)
             Return False
         End Try
     End Function

@@ -77,7 +77,7 @@ Public Class Base
                 sOriginal = sOriginal & sLetra
             Next
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, vbCritical, "Encripta")
+            MsgBox(ex.Message, vbCritical, "Encripta")
         End Try
 
         Return sOriginal
@@ -104,7 +104,7 @@ Public Class Base
                 sEncripta = sEncripta & sLetra
             Next
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, vbCritical, "Desencripta")
+            MsgBox(ex.Message, vbCritical, "Desencripta")
         End Try
 
         Return sEncripta
@@ -118,10 +118,10 @@ Public Class Base
         If Len(sNIF) = 0 Then Return e
         If sNIF.Length <> 9 Then Return e
 
-        If InStr(CStr("1235689"), Microsoft.VisualBasic.Left(sNIF.ToString, 1)) = 0 Then Return e
+        If InStr("1235689", Microsoft.VisualBasic.Left(sNIF, 1)) = 0 Then Return e
 
         For i = 1 To 8
-            iSoma = iSoma + (Val(Mid(sNIF.ToString, i, 1)) * (10 - i))
+            iSoma = iSoma + (Val(Mid(sNIF, i, 1)) * (10 - i))
         Next
 
         iSoma = iSoma Mod 11
@@ -131,7 +131,7 @@ Public Class Base
             Case Else
                 iSoma = 11 - iSoma
         End Select
-        If CStr(iSoma) = Microsoft.VisualBasic.Right(sNIF.ToString, 1) Then e = True
+        If CStr(iSoma) = Microsoft.VisualBasic.Right(sNIF, 1) Then e = True
         Return e
     End Function
 
@@ -151,7 +151,7 @@ Public Class Base
         sPassword = myIni.Ler("SQL", "Password", False)
         sPassword = Desencripta(sPassword)
 
-        myConnectionString = "Data Source=" & sServer.ToString & ";Initial Catalog=" & sEmpresa.Trim & ";Persist security info=True; Application Name=" & My.Application.Info.ProductName & ";User ID=" & sUser.Trim & ";Password=" & sPassword.Trim
+        myConnectionString = "Data Source=" & sServer & ";Initial Catalog=" & sEmpresa.Trim & ";Persist security info=True; Application Name=" & My.Application.Info.ProductName & ";User ID=" & sUser.Trim & ";Password=" & sPassword.Trim
         Return myConnectionString
 
     End Function
@@ -165,10 +165,10 @@ Public Class Base
             Dim oPersistencia As New lanleLix.ini
             oPersistencia.FicheiroIni = sFicheiroIni
 
-            oPersistencia.Escrever("SQL", "Servidor", frm.cb_Servidor.Text.ToString, bEncripata:=False)
-            oPersistencia.Escrever("SQL", "Empresa", frm.cb_BaseDeDados.Text.ToString, bEncripata:=False)
-            oPersistencia.Escrever("SQL", "Username", frm.campo_Username.Text.ToString, bEncripata:=False)
-            oPersistencia.Escrever("SQL", "Password", Encripta(frm.campo_Password.Text.ToString), bEncripata:=False)
+            oPersistencia.Escrever("SQL", "Servidor", frm.cb_Servidor.Text, bEncripata:=False)
+            oPersistencia.Escrever("SQL", "Empresa", frm.cb_BaseDeDados.Text, bEncripata:=False)
+            oPersistencia.Escrever("SQL", "Username", frm.campo_Username.Text, bEncripata:=False)
+            oPersistencia.Escrever("SQL", "Password", Encripta(frm.campo_Password.Text), bEncripata:=False)
             frm = Nothing
             Return True
         Catch ex As Exception
@@ -204,8 +204,6 @@ Public Class Base
         If sServer = "" Or sUser = "" Or sPassword = "" Or sEmpresa = "" Then
             Throw New System.Exception("Erro no preenchimento da configuração de ligação ao SQL")
         End If
-
-        Dim Dados As New AcessoDados
 
         myConnectionString = ConstruirConnectionString(sServer, sUser, sPassword, sEmpresa)
         SqlServer = sServer
@@ -355,10 +353,10 @@ Public Class Lista
     End Property
     Public Function Lista_Mostra() As Syncfusion.Grouping.Record
         'Se o utilizador cancelou
-        If oFrm.ShowDialog() <> DialogResult.OK OrElse IsNothing(CType(oFrm.ListaGrid.Table, Syncfusion.Grouping.Table).CurrentRecord) Then
+        If oFrm.ShowDialog() <> DialogResult.OK OrElse IsNothing(oFrm.ListaGrid.Table.CurrentRecord) Then
             myRecord = Nothing
         Else
-            myRecord = CType(oFrm.ListaGrid.Table, Syncfusion.Grouping.Table).CurrentRecord
+            myRecord = oFrm.ListaGrid.Table.CurrentRecord
         End If
 
         oFrm = Nothing

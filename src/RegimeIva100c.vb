@@ -271,7 +271,7 @@ Public Class RegimeIva100C
 			_MOTIVO_ISENCAO_TX4 = IIf(IsDBNull(dr("MOTIVO_ISENCAO_TX4")), "", dr("MOTIVO_ISENCAO_TX4"))
 			Return True
 		Catch ex As Exception
-			MsgBox(ex.Message.ToString)
+			MsgBox(ex.Message)
 			Return False
 		End Try
 

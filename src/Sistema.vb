@@ -73,7 +73,6 @@ Public Class Sistema
     ''' </summary>
     Public Function GetPublicFolder() As String
         Try
-            Dim sNomeDoF_P As String = String.Empty
             Return IO.Path.GetDirectoryName(System.Environment.GetFolderPath(Environment.SpecialFolder.CommonDesktopDirectory))
         Catch ex As Exception
             Return ""

@@ -120,7 +120,7 @@ Public Class ini
                 sEncripta = sEncripta & sLetra
             Next
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, vbCritical, "Desencripta")
+            MsgBox(ex.Message, vbCritical, "Desencripta")
         End Try
 
         Return (sEncripta)
@@ -146,7 +146,7 @@ Public Class ini
                 sOriginal = sOriginal & sLetra
             Next
         Catch ex As Exception
-            MsgBox(ex.Message.ToString, vbCritical, "Encripta")
+            MsgBox(ex.Message, vbCritical, "Encripta")
         End Try
 
         Return (sOriginal)

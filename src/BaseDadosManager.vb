@@ -19,7 +19,7 @@ Public Class BaseDadosManager
                                  where o.type = 'PK' and OBJECT_NAME(o.parent_object_id)='{0}'
                                  ORDER BY OBJECT_SCHEMA_NAME(o.parent_object_id), OBJECT_NAME(o.parent_object_id), ic.key_ordinal
 "
-    Const slqStored As String = "SELECT DISTINCT o.name AS Nome, m.Definition as Definicao FROM sys.sql_modules m INNER JOIN sys.objects o ON m.object_id = o.object_id
+    Const sqlStored As String = "SELECT DISTINCT o.name AS Nome, m.Definition as Definicao FROM sys.sql_modules m INNER JOIN sys.objects o ON m.object_id = o.object_id
                                 where (o.type_desc ='SQL_STORED_PROCEDURE') and (o.name like '{0}%')"
     Const SqlVerificaTabela = "SELECT count(Table_Name) as Existe FROM information_schema.tables where Table_catalog ='{0}' and Table_Name ='{1}' "
     Const SqlVerificaColuna As String = "SELECT COLUMN_NAME, IS_NULLABLE,DATA_TYPE,CHARACTER_MAXIMUM_LENGTH FROM INFORMATION_SCHEMA.COLUMNS
@@ -230,7 +230,7 @@ Public Class BaseDadosManager
         Dim ds As AcessoDados = New AcessoDados
         ds.ConectionString = mySql.ConnectionString
         Dim dts As DataTable
-        SQL = String.Format(BaseDadosManager.slqStored, TextoSql(sPrefixo))
+        SQL = String.Format(BaseDadosManager.sqlStored, TextoSql(sPrefixo))
         dts = ds.DataTable_Get(SQL)
         For Each dr As DataRow In dts.Rows
             oStored = New lanleLix.Indice.SqlStored

@@ -5,13 +5,13 @@ Imports System.Data.SqlClient
 ''' constructor.
 ''' </summary>
 Public Class Sage100C_Listas
-	Private myCom As String = String.Empty
+	Private myConnectionString As String = String.Empty
 
 	'construtor de classe
 	' a cada onjecto de acesso deverá ser passado obrigatóriamente
 	' a respectiva string e ligação
 	Public Sub New(ByVal sConnectionString As String)
-		myCom = sConnectionString
+		myConnectionString = sConnectionString
 	End Sub
 
 	Public Enum tv
@@ -53,9 +53,9 @@ Public Class Sage100C_Listas
 
 		End Select
 
-		Dim cAceso As New AcessoDados With {.ConectionString = myCom}
+		Dim cAcesso As New AcessoDados With {.ConectionString = myConnectionString}
 
-		Return cAceso.DataTable_Get(sSql)
+		Return cAcesso.DataTable_Get(sSql)
 
 	End Function
 

@@ -38,13 +38,13 @@ Public Class Sage100C_Validar
 
 		'DataTable
 
-		Dim myRecord As DataTable
+		Dim oDatatable As DataTable
 
-		Dim cAceso As New AcessoDados With {.ConectionString = _ConnectionString}
+		Dim cAcesso As New AcessoDados With {.ConectionString = _ConnectionString}
 
-		myRecord = cAceso.DataTable_Get(sSql)
+		oDatatable = cAcesso.DataTable_Get(sSql)
 
-		Return myRecord.Rows(0).Item(0)
+		Return oDatatable.Rows(0).Item(0)
 
 	End Function
 

@@ -61,16 +61,16 @@ Public Class SageDoc
 		Dim sSql As String = String.Format(SqlCab, Replace(sKey.TdDoc, "'", "''"), sKey.Numero, Replace(sKey.Serie, "'", "''"), sKey.Ano)
 
 		'DataTable
-		Dim myRecord As DataTable
+		Dim oDatatable As DataTable
 
-		Dim cAceso As New AcessoDados With {.ConectionString = ConectionString}
+		Dim cAcesso As New AcessoDados With {.ConectionString = ConectionString}
 
-		myRecord = cAceso.DataTable_Get(sSql)
+		oDatatable = cAcesso.DataTable_Get(sSql)
 
-		CarregaCab(myRecord)
+		CarregaCab(oDatatable)
 
 		sSql = String.Format(SqlLin, Replace(sKey.TdDoc, "'", "''"), sKey.Numero, Replace(sKey.Serie, "'", "''"), sKey.Ano)
-		CarregaLin(cAceso.DataTable_Get(sSql))
+		CarregaLin(cAcesso.DataTable_Get(sSql))
 
 		Return True
 

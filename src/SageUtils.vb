@@ -44,11 +44,11 @@ Public Class SageUtils
         Dim DocConfig As New DocConfig
         Dim Sql As String
         Dim Ds As DataTable
-        Dim VectorClass As New AcessoDados()
-        VectorClass.ConectionString = myC
+        Dim oAcesso As New AcessoDados()
+        oAcesso.ConectionString = myC
 
         Sql = String.Format(sqlModelo, SqlTexto(sTipoDoc))
-        Ds = VectorClass.DataTable_Get(Sql)
+        Ds = oAcesso.DataTable_Get(Sql)
         If Not IsNothing(Ds) Then
             ' Only the first TPDOC row is read. AREAG = 0 forces the internal-document layout with
             ' one copy.
@@ -68,25 +68,25 @@ Public Class SageUtils
     ''' </summary>
     Public Function PedeImpressaoDocumentol(KeyDoc As SageKeyDoc, UserId As String, NumeroVias As Integer, myC As String) As Boolean
         Try
-            Dim VectorClass As New AcessoDados()
-            VectorClass.ConectionString = myC
+            Dim oAcesso As New AcessoDados()
+            oAcesso.ConectionString = myC
             Dim Sql As String
             ' Clears the user's earlier queue so that only this document's copies remain.
             Sql = String.Format(sqlLimpa, SqlTexto(UserId))
-            VectorClass.ExecutaSql(Sql)
+            oAcesso.ExecutaSql(Sql)
             Sql = sqlProximoNumero
-            Dim DsData As DataTable = VectorClass.DataTable_Get(Sql)
+            Dim DsData As DataTable = oAcesso.DataTable_Get(Sql)
             ' One Chave is shared by every copy. Copies are told apart by NUMVIA.
             Dim Chave As Integer = DsData.Rows(0)("Chave")
             Sql = String.Format(sqlCert, KeyDoc.Ano, SqlTexto(KeyDoc.TdDoc), SqlTexto(KeyDoc.Serie), KeyDoc.Numero)
-            DsData = VectorClass.DataTable_Get(Sql)
+            DsData = oAcesso.DataTable_Get(Sql)
             Dim Strcert As String = DsData.Rows(0)("Chave")
             Dim Strhash As String = DsData.Rows(0)("HASHCERTIFICATE")
             ' Copies are numbered from 1. If NumeroVias <= 0, nothing is inserted and the method
             ' still returns True.
             For S = 1 To NumeroVias
                 Sql = String.Format(sqlInsere, Chave, SqlTexto(UserId), SqlTexto(KeyDoc.TdDoc), KeyDoc.Ano, SqlTexto(KeyDoc.Serie), KeyDoc.Numero, Strcert, S)
-                VectorClass.ExecutaSql(Sql)
+                oAcesso.ExecutaSql(Sql)
             Next
             Return True
         Catch ex As Exception
@@ -99,11 +99,11 @@ Public Class SageUtils
     ''' </summary>
     Public Function LerModelosPorDocumento(sTipoDoc As String, myC As String) As DataTable
         Try
-            Dim VectorClass As New AcessoDados()
-            VectorClass.ConectionString = myC
+            Dim oAcesso As New AcessoDados()
+            oAcesso.ConectionString = myC
             Dim Sql As String
             Sql = String.Format(sqlListaDocumentos, SqlTexto(sTipoDoc))
-            Dim Ds As DataTable = VectorClass.DataTable_Get(Sql)
+            Dim Ds As DataTable = oAcesso.DataTable_Get(Sql)
             Return Ds
         Catch ex As Exception
             Return Nothing
